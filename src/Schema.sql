@@ -1,0 +1,1 @@
+CREATE TABLE DocumentWorkflowState (DocumentId INTEGER PRIMARY KEY, State TEXT NOT NULL);
